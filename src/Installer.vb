@@ -18,12 +18,18 @@ Public Partial Class Installer
     End Sub
 
     ''' <summary>
-    ''' Both setup hooks are empty, so only the base Installer steps run.
+    ''' BeforeInstall is empty; AfterInstall creates the product key in the registry and records the
+    ''' install date (dd.MM.yyyy) that the trial check reads, keeping a date already recorded.
     ''' </summary>
     Private Sub Installer_BeforeInstall(ByVal sender As System.Object, ByVal e As System.Configuration.Install.InstallEventArgs) Handles MyBase.BeforeInstall
     End Sub
 
     Private Sub Installer_AfterInstall(ByVal sender As System.Object, ByVal e As System.Configuration.Install.InstallEventArgs) Handles MyBase.AfterInstall
+        Dim regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\BrivoRio\Outlook ExAttachments")
+        If regKey.GetValue("InstallDate") Is Nothing Then
+            regKey.SetValue("InstallDate", Date.Now.ToString("dd.MM.yyyy"))
+        End If
+        regKey.Close()
     End Sub
 
 End Class

@@ -191,6 +191,7 @@ Public Class frmMain
                         ' Alle Anhänge nur aus dem aktuellen Ordner exportieren
                         ' Setzt die aktuelle markierte Node aus
                         Dim aktNode As Infragistics.Win.UltraWinTree.UltraTreeNode = utvOtlFolder.SelectedNodes(0)
+                        SaveByXX(aktSaveBy, False)
                         TraverseNodes(Me.utvOtlFolder.SelectedNodes(0).Nodes)
                         ' Fokus wieder auf die ursprüngliche Node setzen
                         aktNode.Selected = True
@@ -694,7 +695,7 @@ Public Class frmMain
             Try
                 aktMailItem = CType(OtlNs.GetItemFromID(item.Tag), Outlook.MailItem)
 
-                Dim DirectoryPath As String = My.Settings.FldDestination & "\"
+                Dim DirectoryPath As String = DirectCast(utmMain.Tools("FolderPath"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text & "\"
 
                 Select Case SaveBy
                     Case ExAttachments.frmMain.SaveBy.FileType

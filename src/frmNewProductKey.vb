@@ -42,15 +42,15 @@ Public Class frmNewProductKey
     End Sub
 
     ''' <summary>
-    ''' Only TrialMode and CorrectProductID change the icon; any other mode leaves the previous
+    ''' Only Demo and Full change the icon; any other mode leaves the previous
     ''' image shown.
     ''' </summary>
     Private Function CheckProductState() As Boolean
 
         Select Case frmMain.GetProductType(uteProductKey.Text)
-            Case frmMain.ProgramMode.TrialMode
+            Case frmMain.ProgramMode.Demo
                 upbIndicator.Image = My.Resources.ForbidSign2_24hm
-            Case frmMain.ProgramMode.CorrectProductID
+            Case frmMain.ProgramMode.Full
                 upbIndicator.Image = My.Resources.GreenCheckmark_24hm
         End Select
 

@@ -1,0 +1,30 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace My
+
+    'HINWEIS: Diese Datei wird automatisch generiert. Ändern Sie sie nicht direkt. Verwenden Sie den Projekt-Designer,
+    ' um Änderungen vorzunehmen (Eigenschaften des Projekts, Registerkarte "Anwendung").
+    Partial Friend Class MyApplication
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+        Public Sub New()
+            MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+            Me.IsSingleInstance = False
+            Me.EnableVisualStyles = True
+            Me.SaveMySettingsOnExit = True
+            Me.ShutDownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.ExAttachments.frmMain
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+        Protected Overrides Sub OnCreateSplashScreen()
+            Me.SplashScreen = Global.ExAttachments.frmSplashScreen
+        End Sub
+    End Class
+End Namespace
