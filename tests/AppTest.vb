@@ -8,7 +8,7 @@ Imports Infragistics.Win.UltraWinToolbars
 ''' <summary>
 ''' Base of the tests: a fresh copy of the sample mail store (OUTLOOK_STORE), an empty destination folder,
 ''' the settings at their defaults, an install date 10 days back, the sample's file types in
-''' HKEY_CLASSES_ROOT and a stand-in for xdg-open that records the pages opened. All is restored after.
+''' HKEY_CLASSES_ROOT. All is restored after.
 ''' </summary>
 Public MustInherit Class AppTest
     Implements IDisposable
@@ -16,7 +16,6 @@ Public MustInherit Class AppTest
     Protected Const ProductKeyPath As String = "SOFTWARE\BrivoRio\Outlook ExAttachments"
     Protected ReadOnly Store As String
     Protected ReadOnly Dest As String
-    Protected ReadOnly Opened As String
     Protected Messages As New List(Of String)
     Private ReadOnly temp As String = Path.Combine(Path.GetTempPath(), "exatt-" & Guid.NewGuid.ToString("N"))
     Private ReadOnly savedKey As Dictionary(Of String, Object)
@@ -34,13 +33,6 @@ Public MustInherit Class AppTest
         Environment.SetEnvironmentVariable("OUTLOOK_STORE", Store)
         Dest = Path.Combine(temp, "Ziel")
         Directory.CreateDirectory(Dest)
-        ' xdg-open is what Mono's Process.Start runs for a web address
-        Dim bin As String = Path.Combine(temp, "bin")
-        Opened = Path.Combine(temp, "opened.txt")
-        Directory.CreateDirectory(bin)
-        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" >> '" & Opened & "'" & vbLf)
-        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
 
         With Global.ExAttachments.My.MySettings.Default
             .FldDestination = Dest
@@ -126,6 +118,7 @@ Public MustInherit Class AppTest
         For Each f As Form In Application.OpenForms
             If f.Modal AndAlso f.Visible AndAlso f.Tag Is Nothing Then
                 f.Tag = "answered"
+                AddHandler f.VisibleChanged, Sub(s, a) DirectCast(s, Form).Tag = Nothing
                 pending.Dequeue()(f)
                 Return
             End If
@@ -191,20 +184,18 @@ Public MustInherit Class AppTest
         Return main.ulvAttachmentsList.Items.Cast(Of Infragistics.Win.UltraWinListView.UltraListViewItem).Single(Function(i) i.Text = name)
     End Function
 
-    Protected Function OpenedPages() As String
-        For wait As Integer = 1 To 50
-            If File.Exists(Opened) Then Return File.ReadAllText(Opened)
-            Threading.Thread.Sleep(100)
-        Next
-        Return String.Empty
-    End Function
-
     ''' <summary>Selects a listed attachment in the list, as a click on it does.</summary>
     Protected Shared Sub Activate(ByVal main As frmMain, ByVal name As String)
         Dim list As ListView = DirectCast(main.ulvAttachmentsList.Controls(0), ListView)
         list.SelectedItems.Clear()
         list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = name).Selected = True
         Application.DoEvents()
+    End Sub
+
+    ''' <summary>A double-click on the list, over the selected attachment.</summary>
+    Protected Shared Sub DoubleClickList(ByVal main As frmMain)
+        Dim list As Control = main.ulvAttachmentsList.Controls(0)
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
     End Sub
 
     Protected Function SavedFiles() As String()

@@ -15,9 +15,8 @@ Namespace Infragistics.Win.UltraWinListView
     End Enum
 
     Public Enum SelectionType
-        None
+        [Default]
         [Single]
-        Extended
     End Enum
 
     Public Enum CheckBoxStyle
@@ -27,20 +26,12 @@ Namespace Infragistics.Win.UltraWinListView
 
     Public Class ItemActivatedEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Item As UltraListViewItem
-
-        Public Sub New(item As UltraListViewItem)
-            Me.Item = item
-        End Sub
+        Public Property Item As UltraListViewItem
     End Class
 
     Public Class ItemDoubleClickEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Item As UltraListViewItem
-
-        Public Sub New(item As UltraListViewItem)
-            Me.Item = item
-        End Sub
+        Public Property Item As UltraListViewItem
     End Class
 
     Public Class GroupHeaderMargins
@@ -64,45 +55,40 @@ Namespace Infragistics.Win.UltraWinListView
         Public Property SubItemsVisibleByDefault As Boolean
     End Class
 
-    ''' <summary>A Details column; each change redraws the ListView's columns.</summary>
+    ''' <summary>A Details column: a ColumnHeader of the ListView.</summary>
     Public Class UltraListViewColumnBase
-        Friend Owner As UltraListView
-        Private txt As String = ""
-        Private w As Integer = 120
+        Friend ReadOnly Header As New ColumnHeader With {.Width = 120}
         Public Property Key As String
 
         Public Property Text As String
             Get
-                Return txt
+                Return Header.Text
             End Get
             Set(value As String)
-                txt = value
-                Owner.SyncColumns()
+                Header.Text = value
             End Set
         End Property
 
         Public Property Width As Integer
             Get
-                Return w
+                Return Header.Width
             End Get
             Set(value As Integer)
-                w = value
-                Owner.SyncColumns()
+                Header.Width = value
             End Set
         End Property
     End Class
 
     Public Class UltraListViewMainColumn
         Inherits UltraListViewColumnBase
-        Private sort As Sorting
+        Friend Inner As ListView
 
         Public Property Sorting As Sorting
             Get
-                Return sort
+                Return CType(Inner.Sorting, Sorting)
             End Get
             Set(value As Sorting)
-                sort = value
-                Owner.SyncColumns()
+                Inner.Sorting = CType(value, SortOrder)
             End Set
         End Property
     End Class
@@ -111,25 +97,26 @@ Namespace Infragistics.Win.UltraWinListView
         Inherits UltraListViewColumnBase
         Private vis As DefaultableBoolean
 
+        ''' <summary>False hides the column (width 0).</summary>
         Public Property VisibleInDetailsView As DefaultableBoolean
             Get
                 Return vis
             End Get
             Set(value As DefaultableBoolean)
                 vis = value
-                Owner.SyncColumns()
+                If value = DefaultableBoolean.False Then Width = 0
             End Set
         End Property
     End Class
 
     Public Class UltraListViewSubItemColumnsCollection
         Inherits List(Of UltraListViewSubItemColumn)
-        Friend Owner As UltraListView
+        Friend Inner As ListView
 
         Public Overloads Function Add(key As String) As UltraListViewSubItemColumn
-            Dim c As New UltraListViewSubItemColumn With {.Owner = Owner, .Key = key, .Text = key}
+            Dim c As New UltraListViewSubItemColumn With {.Key = key, .Text = key}
             Add(c)
-            Owner.SyncColumns()
+            Inner.Columns.Add(c.Header)
             Return c
         End Function
 
@@ -146,7 +133,7 @@ Namespace Infragistics.Win.UltraWinListView
 
         Friend Sub New(key As String)
             Me.Key = key
-            Group = New ListViewGroup(If(key, ""), If(key, ""))
+            Group = New ListViewGroup(key, key)
         End Sub
 
         ''' <summary>The header shown above the group's items.</summary>
@@ -156,49 +143,41 @@ Namespace Infragistics.Win.UltraWinListView
             End Get
             Set(value As String)
                 Group.Header = value
-                If Group.ListView IsNot Nothing Then Group.ListView.Invalidate()
+                Group.ListView?.Invalidate()
             End Set
         End Property
     End Class
 
     Public Class UltraListViewGroupsCollection
-        Private ReadOnly lv As ListView
-        Private ReadOnly list As New List(Of UltraListViewGroup)
+        Inherits List(Of UltraListViewGroup)
+        Friend Inner As ListView
 
-        Friend Sub New(lv As ListView)
-            Me.lv = lv
-        End Sub
-
-        Public Function Add(key As String) As UltraListViewGroup
+        Public Overloads Function Add(key As String) As UltraListViewGroup
             Dim g As New UltraListViewGroup(key)
-            list.Add(g)
-            lv.Groups.Add(g.Group)
+            Add(g)
+            Inner.Groups.Add(g.Group)
             Return g
         End Function
 
-        Public Sub Clear()
-            lv.Groups.Clear()
-            list.Clear()
+        Public Shadows Sub Clear()
+            Inner.Groups.Clear()
+            MyBase.Clear()
         End Sub
 
-        Public Function Exists(key As String) As Boolean
+        Public Overloads Function Exists(key As String) As Boolean
             Return Item(key) IsNot Nothing
         End Function
 
-        Default Public ReadOnly Property Item(key As String) As UltraListViewGroup
+        Default Public Overloads ReadOnly Property Item(key As String) As UltraListViewGroup
             Get
-                Return list.Find(Function(g) String.Equals(g.Key, key, StringComparison.OrdinalIgnoreCase))
+                Return Find(Function(g) String.Equals(g.Key, key, StringComparison.OrdinalIgnoreCase))
             End Get
         End Property
     End Class
 
     Public Class UltraListViewSubItem
-        Private ReadOnly sub_ As ListViewItem.ListViewSubItem
+        Inherits ListViewItem.ListViewSubItem
         Private val As Object
-
-        Friend Sub New(s As ListViewItem.ListViewSubItem)
-            sub_ = s
-        End Sub
 
         Public Property Value As Object
             Get
@@ -206,26 +185,25 @@ Namespace Infragistics.Win.UltraWinListView
             End Get
             Set(value As Object)
                 val = value
-                sub_.Text = If(value Is Nothing, "", value.ToString())
+                Text = If(value?.ToString(), "")
             End Set
         End Property
     End Class
 
     Public Class UltraListViewItem
-        Friend ReadOnly Item As ListViewItem
+        Inherits ListViewItem
         Private val As Object
         Private grp As UltraListViewGroup
-        Public Property Tag As Object
         Public ReadOnly Property Appearance As New Appearance
-        Public ReadOnly Property SubItems As New List(Of UltraListViewSubItem)
+        Public Shadows ReadOnly Property SubItems As New List(Of UltraListViewSubItem)
 
         Friend Sub New(owner As UltraListView, key As String, value As Object)
-            Item = New ListViewItem() With {.Name = key, .Tag = Me}
+            Name = key
             Me.Value = value
             For i As Integer = 1 To owner.SubItemColumns.Count
-                SubItems.Add(New UltraListViewSubItem(Item.SubItems.Add("")))
+                SubItems.Add(New UltraListViewSubItem())
+                MyBase.SubItems.Add(SubItems(i - 1))
             Next
-            AddHandler Appearance.Changed, Sub() owner.ShowImage(Me)
         End Sub
 
         ''' <summary>The main column's value (the item's text).</summary>
@@ -235,74 +213,51 @@ Namespace Infragistics.Win.UltraWinListView
             End Get
             Set(value As Object)
                 val = value
-                Item.Text = If(value Is Nothing, "", value.ToString())
+                Text = If(value?.ToString(), "")
             End Set
         End Property
 
         Public Property CheckState As CheckState
             Get
-                Return If(Item.Checked, CheckState.Checked, CheckState.Unchecked)
+                Return If(Checked, CheckState.Checked, CheckState.Unchecked)
             End Get
             Set(value As CheckState)
-                Item.Checked = (value = CheckState.Checked)
+                Checked = (value = CheckState.Checked)
             End Set
         End Property
 
-        Public Property Group As UltraListViewGroup
+        Public Shadows Property Group As UltraListViewGroup
             Get
                 Return grp
             End Get
             Set(value As UltraListViewGroup)
                 grp = value
-                Item.Group = If(value Is Nothing, Nothing, value.Group)
+                MyBase.Group = value?.Group
             End Set
         End Property
     End Class
 
     Public Class UltraListViewItemsCollection
-        Implements IEnumerable
-        Private ReadOnly owner As UltraListView
-        Friend ReadOnly List As New List(Of UltraListViewItem)
+        Inherits List(Of UltraListViewItem)
+        Friend Owner As UltraListView
 
-        Friend Sub New(owner As UltraListView)
-            Me.owner = owner
-        End Sub
-
-        Public Function Add(key As String, value As Object) As UltraListViewItem
-            Dim it As New UltraListViewItem(owner, key, value)
-            List.Add(it)
-            owner.Inner.Items.Add(it.Item)
+        Public Overloads Function Add(key As String, value As Object) As UltraListViewItem
+            Dim it As New UltraListViewItem(Owner, key, value)
+            Add(it)
+            Owner.Inner.Items.Add(it)
             Return it
         End Function
 
-        Public Sub Clear()
-            owner.Inner.Items.Clear()
-            owner.Images.Images.Clear()
-            List.Clear()
+        Public Shadows Sub Clear()
+            Owner.Inner.Items.Clear()
+            MyBase.Clear()
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As UltraListViewItem
-            Get
-                Return List(index)
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.ToArray().GetEnumerator()
-        End Function
     End Class
 
     Public Class UltraListView
         Inherits Control
         Implements ISupportInitialize
         Friend ReadOnly Inner As New ListView With {.Dock = DockStyle.Fill, .CheckBoxes = True, .View = View.Details, .FullRowSelect = True, .HideSelection = False, .MultiSelect = False}
-        Friend ReadOnly Images As New ImageList With {.ColorDepth = ColorDepth.Depth32Bit, .ImageSize = New Size(16, 16)}
         Private vw As UltraListViewStyle
         Private dblFrom As Integer
         Private dblTime As Integer
@@ -321,15 +276,13 @@ Namespace Infragistics.Win.UltraWinListView
         Public Property ImageTransparentColor As Color
 
         Public Sub New()
-            MainColumn = New UltraListViewMainColumn With {.Owner = Me}
-            SubItemColumns = New UltraListViewSubItemColumnsCollection With {.Owner = Me}
-            Items = New UltraListViewItemsCollection(Me)
-            Groups = New UltraListViewGroupsCollection(Inner)
-            Inner.SmallImageList = Images
-            Inner.LargeImageList = Images
+            MainColumn = New UltraListViewMainColumn With {.Inner = Inner}
+            SubItemColumns = New UltraListViewSubItemColumnsCollection With {.Inner = Inner}
+            Items = New UltraListViewItemsCollection With {.Owner = Me}
+            Groups = New UltraListViewGroupsCollection With {.Inner = Inner}
+            Inner.Columns.Add(MainColumn.Header)
             Controls.Add(Inner)
-            SyncColumns()
-            AddHandler Inner.SelectedIndexChanged, AddressOf InnerSelected
+            AddHandler Inner.ItemSelectionChanged, AddressOf InnerSelected
             AddHandler Inner.DoubleClick, Sub() DoubleClicked(1)
             AddHandler Inner.MouseDoubleClick, Sub() DoubleClicked(2)
         End Sub
@@ -339,21 +292,24 @@ Namespace Infragistics.Win.UltraWinListView
                 Return vw
             End Get
             Set(value As UltraListViewStyle)
+                ' A ListView shows no check boxes in Tile view.
                 vw = value
+                If value = UltraListViewStyle.Tiles Then Inner.CheckBoxes = False
                 Inner.View = {System.Windows.Forms.View.Details, System.Windows.Forms.View.List, System.Windows.Forms.View.LargeIcon, System.Windows.Forms.View.Tile}(value)
+                If value <> UltraListViewStyle.Tiles Then Inner.CheckBoxes = True
             End Set
         End Property
 
         Public ReadOnly Property CheckedItems As List(Of UltraListViewItem)
             Get
-                Return Items.List.FindAll(Function(i) i.CheckState = CheckState.Checked)
+                Return Items.FindAll(Function(i) i.CheckState = CheckState.Checked)
             End Get
         End Property
 
         ''' <summary>The group of the item at pt (client coordinates), or Nothing.</summary>
         Public Function GroupFromPoint(pt As Point) As UltraListViewGroup
             Dim lvi As ListViewItem = Inner.HitTest(pt).Item
-            Return If(lvi Is Nothing, Nothing, DirectCast(lvi.Tag, UltraListViewItem).Group)
+            Return DirectCast(lvi, UltraListViewItem)?.Group
         End Function
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -367,33 +323,17 @@ Namespace Infragistics.Win.UltraWinListView
             MyBase.OnContextMenuStripChanged(e)
         End Sub
 
-        Friend Sub SyncColumns()
-            If MainColumn Is Nothing OrElse SubItemColumns Is Nothing Then Return
-            Inner.Columns.Clear()
-            Inner.Columns.Add(MainColumn.Text, MainColumn.Width)
-            For Each c As UltraListViewSubItemColumn In SubItemColumns
-                Inner.Columns.Add(c.Text, If(c.VisibleInDetailsView = DefaultableBoolean.False, 0, c.Width))
-            Next
-            Inner.Sorting = {SortOrder.None, SortOrder.Ascending, SortOrder.Descending}(MainColumn.Sorting)
-        End Sub
-
-        Friend Sub ShowImage(it As UltraListViewItem)
-            Dim img As Image = TryCast(it.Appearance.Image, Image)
-            If img Is Nothing Then
-                it.Item.ImageIndex = -1
-            Else
-                Images.Images.Add(img)
-                it.Item.ImageIndex = Images.Images.Count - 1
-            End If
-        End Sub
-
+        ''' <summary>The selected item, else the focused one (Mono counts no SelectedItems before the handle exists).</summary>
         Private Function Current() As UltraListViewItem
-            Dim lvi As ListViewItem = If(Inner.SelectedItems.Count > 0, Inner.SelectedItems(0), Inner.FocusedItem)
-            Return If(lvi Is Nothing, Nothing, DirectCast(lvi.Tag, UltraListViewItem))
+            Dim lvi As ListViewItem = Inner.FocusedItem
+            For Each i As ListViewItem In Inner.Items
+                If i.Selected Then lvi = i
+            Next
+            Return DirectCast(lvi, UltraListViewItem)
         End Function
 
-        Private Sub InnerSelected(sender As Object, e As EventArgs)
-            If Inner.SelectedItems.Count > 0 Then RaiseEvent ItemActivated(Me, New ItemActivatedEventArgs(Current()))
+        Private Sub InnerSelected(sender As Object, e As ListViewItemSelectionChangedEventArgs)
+            If e.IsSelected Then RaiseEvent ItemActivated(Me, New ItemActivatedEventArgs With {.Item = DirectCast(e.Item, UltraListViewItem)})
         End Sub
 
         ''' <summary>One double-click raises both DoubleClick and MouseDoubleClick: the second of a pair is dropped.</summary>
@@ -406,7 +346,7 @@ Namespace Infragistics.Win.UltraWinListView
             dblFrom = source
             dblTime = now
             Dim it As UltraListViewItem = Current()
-            If it IsNot Nothing Then RaiseEvent ItemDoubleClick(Me, New ItemDoubleClickEventArgs(it))
+            If it IsNot Nothing Then RaiseEvent ItemDoubleClick(Me, New ItemDoubleClickEventArgs With {.Item = it})
         End Sub
     End Class
 

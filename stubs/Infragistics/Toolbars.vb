@@ -11,7 +11,6 @@ Namespace Infragistics.Win.UltraWinToolbars
 
     Public Enum RibbonToolSize
         [Default]
-        Normal
         Large
     End Enum
 
@@ -27,32 +26,21 @@ Namespace Infragistics.Win.UltraWinToolbars
 
     Public Enum ToolDisplayStyle
         [Default]
-        ImageOnlyOnToolbars
         TextOnlyAlways
-        ImageAndText
     End Enum
 
     Public Enum ToolbarStyle
         [Default]
-        Office2003
         Office2007
     End Enum
 
     Public Class ToolEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Tool As ToolBase
-
-        Public Sub New(tool As ToolBase)
-            Me.Tool = tool
-        End Sub
+        Public Property Tool As ToolBase
     End Class
 
     Public Class ToolClickEventArgs
         Inherits ToolEventArgs
-
-        Public Sub New(tool As ToolBase)
-            MyBase.New(tool)
-        End Sub
     End Class
 
     Public Class AppearanceHolder
@@ -62,26 +50,16 @@ Namespace Infragistics.Win.UltraWinToolbars
     ''' <summary>Properties shared by all instances of a tool; the root tool's are the ones shown.</summary>
     Public Class SharedProps
         Private ReadOnly owner As ToolBase
-        Private cap As String = ""
         Private en As Boolean = True
         Public ReadOnly Property AppearancesLarge As New AppearanceHolder
         Public ReadOnly Property AppearancesSmall As New AppearanceHolder
+        Public Property Caption As String = ""
         Public Property DisplayStyle As ToolDisplayStyle
         Public Property Width As Integer
 
         Friend Sub New(owner As ToolBase)
             Me.owner = owner
         End Sub
-
-        Public Property Caption As String
-            Get
-                Return cap
-            End Get
-            Set(value As String)
-                cap = value
-                owner.Refresh()
-            End Set
-        End Property
 
         Public Property Enabled As Boolean
             Get
@@ -100,26 +78,15 @@ Namespace Infragistics.Win.UltraWinToolbars
 
     Public Class ToolsCollection
         Inherits List(Of ToolBase)
-        Friend Owner As UltraToolbarsManager
-
-        Public Shadows Sub AddRange(tools As ToolBase())
-            MyBase.AddRange(tools)
-            If Owner Is Nothing Then Return
-            For Each t As ToolBase In tools
-                t.Manager = Owner
-            Next
-        End Sub
 
         Default Public Overloads ReadOnly Property Item(key As String) As ToolBase
             Get
-                Dim t As ToolBase = Find(Function(x) x.Key = key)
-                If t Is Nothing Then Throw New KeyNotFoundException(key)
-                Return t
+                Return Find(Function(x) x.Key = key)
             End Get
         End Property
     End Class
 
-    ''' <summary>A tool; the one in the manager's Tools is the root, whose items (ToolStripItems) show its state.</summary>
+    ''' <summary>A tool; the root one (in the manager's Tools) shows its state on its ToolStripItems.</summary>
     Public MustInherit Class ToolBase
         Public ReadOnly Property Key As String
         Public ReadOnly Property SharedProps As SharedProps
@@ -139,7 +106,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             it.Enabled = SharedProps.Enabled
             If TypeOf it Is ToolStripControlHost Then Return
             it.Text = SharedProps.Caption
-            If Manager IsNot Nothing Then it.Image = Manager.ImageOf(SharedProps, it.ImageScaling = ToolStripItemImageScaling.None)
+            it.Image = Manager?.ImageOf(SharedProps, it.ImageScaling = ToolStripItemImageScaling.None)
         End Sub
 
         Friend Sub Refresh()
@@ -153,13 +120,22 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Try
         End Sub
 
-        Protected Sub Clicked()
-            If Manager IsNot Nothing Then Manager.OnToolClick(Me)
+        ''' <summary>Sizes a hosted box and keeps it on its item (Mono's form autoscaling moves hosted controls only).</summary>
+        Protected Sub Hosted(h As ToolStripControlHost)
+            h.AutoSize = False
+            If SharedProps.Width > 0 Then h.Width = SharedProps.Width
+            Dim keep As EventHandler = Sub() If h.Owner IsNot Nothing AndAlso h.Control.Bounds <> h.Bounds Then h.Control.Bounds = h.Bounds
+            AddHandler h.Control.SizeChanged, keep
+            AddHandler h.Control.LocationChanged, keep
+        End Sub
+
+        Protected Overridable Sub Clicked()
+            Manager?.OnToolClick(Me)
         End Sub
 
         Protected Sub ValueChanged()
             Refresh()
-            If Manager IsNot Nothing Then Manager.OnToolValueChanged(Me)
+            Manager?.OnToolValueChanged(Me)
         End Sub
     End Class
 
@@ -178,7 +154,7 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class StateButtonTool
-        Inherits ToolBase
+        Inherits ButtonTool
         Private chk As Boolean
         Public Property MenuDisplayStyle As StateButtonMenuDisplayStyle
         Public Property ToolbarDisplayStyle As StateButtonToolbarDisplayStyle
@@ -198,28 +174,15 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Set
         End Property
 
-        Friend Overrides Function CreateItem(inMenu As Boolean) As ToolStripItem
-            Dim it As ToolStripItem
-            If inMenu Then
-                Dim m As New ToolStripMenuItem With {.CheckOnClick = True}
-                AddHandler m.CheckedChanged, Sub() If Not Syncing Then Checked = m.Checked
-                it = m
-            Else
-                Dim b As New ToolStripButton With {.CheckOnClick = True}
-                AddHandler b.CheckedChanged, Sub() If Not Syncing Then Checked = b.Checked
-                it = b
-            End If
-            AddHandler it.Click, Sub() Clicked()
-            Return it
-        End Function
+        ''' <summary>A click toggles Checked, then raises ToolClick.</summary>
+        Protected Overrides Sub Clicked()
+            Checked = Not Checked
+            MyBase.Clicked()
+        End Sub
 
         Friend Overrides Sub ShowOn(it As ToolStripItem)
             MyBase.ShowOn(it)
-            If TypeOf it Is ToolStripMenuItem Then
-                DirectCast(it, ToolStripMenuItem).Checked = chk
-            Else
-                DirectCast(it, ToolStripButton).Checked = chk
-            End If
+            If TypeOf it Is ToolStripButton Then DirectCast(it, ToolStripButton).Checked = chk Else DirectCast(it, ToolStripMenuItem).Checked = chk
         End Sub
     End Class
 
@@ -238,22 +201,19 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Return val
             End Get
             Set(value As Object)
-                If If(value Is Nothing OrElse val Is Nothing, value Is val, value.Equals(val)) Then Return
+                If Equals(value, val) Then Return
                 val = value
                 ValueChanged()
             End Set
         End Property
 
         Friend Overrides Function CreateItem(inMenu As Boolean) As ToolStripItem
-            Dim cb As New ToolStripComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .AutoSize = False}
-            If SharedProps.Width > 0 Then cb.Width = SharedProps.Width
+            Dim cb As New ToolStripComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList}
+            Hosted(cb)
             For Each vi As ValueListItem In ValueList.ValueListItems
                 cb.Items.Add(vi.DisplayText)
             Next
-            AddHandler cb.SelectedIndexChanged,
-                Sub()
-                    If Not Syncing AndAlso cb.SelectedIndex >= 0 Then Value = ValueList.ValueListItems(cb.SelectedIndex).DataValue
-                End Sub
+            AddHandler cb.SelectedIndexChanged, Sub() If Not Syncing AndAlso cb.SelectedIndex >= 0 Then Value = ValueList.ValueListItems(cb.SelectedIndex).DataValue
             Return cb
         End Function
 
@@ -284,8 +244,8 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Property
 
         Friend Overrides Function CreateItem(inMenu As Boolean) As ToolStripItem
-            Dim tb As New ToolStripTextBox With {.AutoSize = False}
-            If SharedProps.Width > 0 Then tb.Width = SharedProps.Width
+            Dim tb As New ToolStripTextBox()
+            Hosted(tb)
             If MaxLength > 0 Then tb.MaxLength = MaxLength
             AddHandler tb.TextChanged, Sub() If Not Syncing Then Text = tb.Text
             Return tb
@@ -369,13 +329,11 @@ Namespace Infragistics.Win.UltraWinToolbars
     Public Class UltraToolbarsManager
         Inherits Component
         Implements ISupportInitialize
-        Private ReadOnly areas As New List(Of UltraToolbarsDockArea)
-        Private inited As Boolean
 
         Public Event ToolClick As EventHandler(Of ToolClickEventArgs)
         Public Event ToolValueChanged As EventHandler(Of ToolEventArgs)
 
-        Public ReadOnly Property Tools As ToolsCollection
+        Public ReadOnly Property Tools As New ToolsCollection
         Public ReadOnly Property Ribbon As New Ribbon
         Public ReadOnly Property MenuSettings As New MenuSettings
         Public Property DesignerFlags As Integer
@@ -391,31 +349,33 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public Property UseLargeImagesOnMenu As Boolean
 
         Public Sub New(container As IContainer)
-            Tools = New ToolsCollection With {.Owner = Me}
             If container IsNot Nothing Then container.Add(Me)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
+        ''' <summary>Docks this manager's areas in DockWithinContainer and draws the ribbon in the top one.</summary>
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-            inited = True
-            For Each a As UltraToolbarsDockArea In areas
-                a.Build()
+            For Each t As ToolBase In Tools
+                t.Manager = Me
+            Next
+            For Each c As Control In DockWithinContainer.Controls
+                Dim a As UltraToolbarsDockArea = TryCast(c, UltraToolbarsDockArea)
+                If a Is Nothing OrElse a.ToolbarsManager IsNot Me Then Continue For
+                a.Dock = {DockStyle.Top, DockStyle.Bottom, DockStyle.Left, DockStyle.Right}(a.DockedPosition)
+                If a.DockedPosition <> DockedPosition.Top Then Continue For
+                a.Controls.Clear()
+                a.Controls.Add(BuildRibbon())
             Next
         End Sub
 
-        Friend Sub Attach(area As UltraToolbarsDockArea)
-            areas.Add(area)
-            If inited Then area.Build()
-        End Sub
-
         Friend Sub OnToolClick(t As ToolBase)
-            RaiseEvent ToolClick(Me, New ToolClickEventArgs(t))
+            RaiseEvent ToolClick(Me, New ToolClickEventArgs With {.Tool = t})
         End Sub
 
         Friend Sub OnToolValueChanged(t As ToolBase)
-            RaiseEvent ToolValueChanged(Me, New ToolEventArgs(t))
+            RaiseEvent ToolValueChanged(Me, New ToolEventArgs With {.Tool = t})
         End Sub
 
         ''' <summary>A new item for the instance inst, showing the root tool of the same key.</summary>
@@ -475,35 +435,9 @@ Namespace Infragistics.Win.UltraWinToolbars
 
     Public Class UltraToolbarsDockArea
         Inherits Control
-        Private pos As DockedPosition
-        Private mgr As UltraToolbarsManager
-        Public Property InitialResizeAreaExtent As Integer
-
         Public Property DockedPosition As DockedPosition
-            Get
-                Return pos
-            End Get
-            Set(value As DockedPosition)
-                pos = value
-                Dock = {DockStyle.Top, DockStyle.Bottom, DockStyle.Left, DockStyle.Right}(value)
-            End Set
-        End Property
-
+        Public Property InitialResizeAreaExtent As Integer
         Public Property ToolbarsManager As UltraToolbarsManager
-            Get
-                Return mgr
-            End Get
-            Set(value As UltraToolbarsManager)
-                mgr = value
-                mgr.Attach(Me)
-            End Set
-        End Property
-
-        Friend Sub Build()
-            If pos <> DockedPosition.Top Then Return
-            Controls.Clear()
-            Controls.Add(mgr.BuildRibbon())
-        End Sub
     End Class
 
 End Namespace

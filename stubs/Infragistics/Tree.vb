@@ -2,16 +2,13 @@
 Namespace Infragistics.Win.UltraWinTree
 
     Public Enum UltraTreeDisplayStyle
-        Standard
-        WindowsVista
+        [Default]
         Office2007
     End Enum
 
     Public Enum NodeConnectorStyle
         [Default]
         None
-        Dotted
-        Solid
     End Enum
 
     Public Class Override
@@ -24,41 +21,30 @@ Namespace Infragistics.Win.UltraWinTree
     End Class
 
     Public Class UltraTreeNode
-        Friend ReadOnly Node As TreeNode
-        Public Property Tag As Object
-
-        Public Sub New()
-            Me.New(Nothing, "")
-        End Sub
-
-        Friend Sub New(key As String, text As String)
-            Node = New TreeNode(text) With {.Name = key, .Tag = Me}
-        End Sub
+        Inherits TreeNode
 
         Public ReadOnly Property Key As String
             Get
-                Return Node.Name
+                Return Name
             End Get
         End Property
 
-        Public ReadOnly Property Nodes As TreeNodesCollection
+        Public Shadows ReadOnly Property Nodes As TreeNodesCollection
             Get
-                Return New TreeNodesCollection(Node.Nodes, Nothing)
+                Return New TreeNodesCollection(MyBase.Nodes, Nothing)
             End Get
         End Property
 
-        Private ReadOnly Property Tree As UltraTree
-            Get
-                Return If(Node.TreeView Is Nothing, Nothing, TryCast(Node.TreeView.Parent, UltraTree))
-            End Get
-        End Property
+        Private Function Tree() As UltraTree
+            Return TryCast(TreeView?.Parent, UltraTree)
+        End Function
 
         Public Property Expanded As Boolean
             Get
-                Return Node.IsExpanded
+                Return IsExpanded
             End Get
             Set(value As Boolean)
-                If value Then Node.Expand() Else Node.Collapse()
+                If value Then Expand() Else Collapse()
             End Set
         End Property
 
@@ -68,12 +54,12 @@ Namespace Infragistics.Win.UltraWinTree
                 Return Tree IsNot Nothing AndAlso Tree.SelNode Is Me
             End Get
             Set(value As Boolean)
-                If Tree IsNot Nothing Then Tree.SelectNode(If(value, Me, Nothing))
+                If Tree IsNot Nothing AndAlso (value OrElse Selected) Then Tree.SelectNode(If(value, Me, Nothing))
             End Set
         End Property
 
         Public Overrides Function ToString() As String
-            Return Node.Text
+            Return Text
         End Function
     End Class
 
@@ -88,8 +74,8 @@ Namespace Infragistics.Win.UltraWinTree
         End Sub
 
         Public Function Add(key As String, text As String) As UltraTreeNode
-            Dim n As New UltraTreeNode(key, text)
-            list.Add(n.Node)
+            Dim n As New UltraTreeNode With {.Name = key, .Text = text}
+            list.Add(n)
             Return n
         End Function
 
@@ -106,48 +92,30 @@ Namespace Infragistics.Win.UltraWinTree
 
         Default Public ReadOnly Property Item(index As Integer) As UltraTreeNode
             Get
-                Return DirectCast(list(index).Tag, UltraTreeNode)
+                Return DirectCast(list(index), UltraTreeNode)
             End Get
         End Property
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Dim nodes As New List(Of UltraTreeNode)
-            For Each tn As TreeNode In list
-                nodes.Add(DirectCast(tn.Tag, UltraTreeNode))
-            Next
-            Return nodes.GetEnumerator()
+            Return list.OfType(Of UltraTreeNode)().ToList().GetEnumerator()
         End Function
-    End Class
-
-    Public Class SelectedNodesCollection
-        Private ReadOnly tree As UltraTree
-
-        Friend Sub New(tree As UltraTree)
-            Me.tree = tree
-        End Sub
-
-        ''' <summary>The selected node (index 0); ArgumentOutOfRangeException when none is.</summary>
-        Default Public ReadOnly Property Item(index As Integer) As UltraTreeNode
-            Get
-                If index <> 0 OrElse tree.SelNode Is Nothing Then Throw New ArgumentOutOfRangeException(NameOf(index))
-                Return tree.SelNode
-            End Get
-        End Property
     End Class
 
     Public Class UltraTree
         Inherits Control
         Implements ISupportInitialize
-        Private ReadOnly tv As New TreeView With {.Dock = DockStyle.Fill}
-        Private ov As Override
+        Private ReadOnly tv As New TreeView With {.Dock = DockStyle.Fill, .HideSelection = False}
         Private busy As Boolean
         Friend SelNode As UltraTreeNode
 
         Public Event AfterSelect As EventHandler(Of SelectEventArgs)
 
         Public Property DisplayStyle As UltraTreeDisplayStyle
+        Public Property HideSelection As Boolean
+        Public Property ImageList As ImageList
         Public Property ImageTransparentColor As Color
         Public Property NodeConnectorStyle As NodeConnectorStyle
+        Public Property Override As Override
 
         Public Sub New()
             Controls.Add(tv)
@@ -160,43 +128,13 @@ Namespace Infragistics.Win.UltraWinTree
             End Get
         End Property
 
-        Public ReadOnly Property SelectedNodes As SelectedNodesCollection
+        ''' <summary>The selected node, if any: (0) throws ArgumentOutOfRangeException when none is.</summary>
+        Public ReadOnly Property SelectedNodes As List(Of UltraTreeNode)
             Get
-                Return New SelectedNodesCollection(Me)
+                Dim l As New List(Of UltraTreeNode)
+                If SelNode IsNot Nothing Then l.Add(SelNode)
+                Return l
             End Get
-        End Property
-
-        Public Property HideSelection As Boolean
-            Get
-                Return tv.HideSelection
-            End Get
-            Set(value As Boolean)
-                tv.HideSelection = value
-            End Set
-        End Property
-
-        Public Property ImageList As ImageList
-            Get
-                Return tv.ImageList
-            End Get
-            Set(value As ImageList)
-                tv.ImageList = value
-            End Set
-        End Property
-
-        ''' <summary>Node appearance; an ImageList key as NodeAppearance.Image becomes the nodes' image.</summary>
-        Public Property Override As Override
-            Get
-                Return ov
-            End Get
-            Set(value As Override)
-                ov = value
-                Dim k As String = If(value Is Nothing OrElse value.NodeAppearance Is Nothing, Nothing, TryCast(value.NodeAppearance.Image, String))
-                If k IsNot Nothing Then
-                    tv.ImageKey = k
-                    tv.SelectedImageKey = k
-                End If
-            End Set
         End Property
 
         Public Sub BeginUpdate()
@@ -217,7 +155,7 @@ Namespace Infragistics.Win.UltraWinTree
         Friend Sub SelectNode(n As UltraTreeNode)
             busy = True
             Try
-                tv.SelectedNode = If(n Is Nothing, Nothing, n.Node)
+                tv.SelectedNode = n
             Finally
                 busy = False
             End Try
@@ -227,7 +165,7 @@ Namespace Infragistics.Win.UltraWinTree
 
         Private Sub TreeAfterSelect(sender As Object, e As TreeViewEventArgs)
             If busy OrElse e.Node Is Nothing Then Return
-            SelNode = DirectCast(e.Node.Tag, UltraTreeNode)
+            SelNode = DirectCast(e.Node, UltraTreeNode)
             RaiseEvent AfterSelect(Me, New SelectEventArgs())
         End Sub
     End Class
