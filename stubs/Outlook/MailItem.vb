@@ -50,26 +50,12 @@ Namespace Microsoft.Office.Interop.Outlook
 
         Public Property Body As String
             Get
-                If Message.TextBody Is Nothing AndAlso Message.HtmlBody IsNot Nothing Then
-                    Return HtmlText(Message.HtmlBody)
-                End If
                 Return If(Message.TextBody, String.Empty)
             End Get
             Set(value As String)
                 SetText("plain", value)
             End Set
         End Property
-
-        ' The text of an HTML body without its tags
-        Private Shared Function HtmlText(html As String) As String
-            Dim result As New System.Text.StringBuilder
-            Dim tokenizer As New MimeKit.Text.HtmlTokenizer(New StringReader(html))
-            Dim token As MimeKit.Text.HtmlToken = Nothing
-            While tokenizer.ReadNextToken(token)
-                If token.Kind = MimeKit.Text.HtmlTokenKind.Data Then result.Append(DirectCast(token, MimeKit.Text.HtmlDataToken).Data)
-            End While
-            Return result.ToString().Trim()
-        End Function
 
         ' Replaces the text of the mail's text/plain or text/html body part; the attachments stay in place.
         Private Sub SetText(subtype As String, value As String)
@@ -93,7 +79,7 @@ Namespace Microsoft.Office.Interop.Outlook
         End Sub
 
         Public Sub Display()
-            Dim text As String = "Von: " & SenderName & vbLf & "Betreff: " & Message.Subject & vbLf & vbLf & Body
+            Dim text As String = "Von: " & SenderName & vbLf & "Betreff: " & Message.Subject & vbLf & vbLf & If(Message.TextBody, Message.HtmlBody)
             Dim form As New Form With {.Text = Message.Subject, .Width = 640, .Height = 480}
             form.Controls.Add(New TextBox With {.Multiline = True, .ReadOnly = True, .TabStop = False, .ScrollBars = ScrollBars.Both, .Dock = DockStyle.Fill,
                               .Text = text.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Replace(vbLf, vbCrLf)})
@@ -152,13 +138,9 @@ Namespace Microsoft.Office.Interop.Outlook
         End Property
 
         Public Sub SaveAsFile(Path As String)
-            If TypeOf entity Is MessagePart Then
-                DirectCast(entity, MessagePart).Message.WriteTo(Path)
-            Else
-                Using stream As FileStream = File.Create(Path)
-                    DirectCast(entity, MimePart).Content.DecodeTo(stream)
-                End Using
-            End If
+            Using stream As FileStream = File.Create(Path)
+                DirectCast(entity, MimePart).Content.DecodeTo(stream)
+            End Using
         End Sub
 
         ' Takes the part out of the message tree; the next Save writes the mail without it.
