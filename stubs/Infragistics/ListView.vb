@@ -259,8 +259,6 @@ Namespace Infragistics.Win.UltraWinListView
         Implements ISupportInitialize
         Friend ReadOnly Inner As New ListView With {.Dock = DockStyle.Fill, .CheckBoxes = True, .View = View.Details, .FullRowSelect = True, .HideSelection = False, .MultiSelect = False}
         Private vw As UltraListViewStyle
-        Private dblFrom As Integer
-        Private dblTime As Integer
 
         Public Event ItemActivated As EventHandler(Of ItemActivatedEventArgs)
         Public Event ItemDoubleClick As EventHandler(Of ItemDoubleClickEventArgs)
@@ -283,8 +281,7 @@ Namespace Infragistics.Win.UltraWinListView
             Inner.Columns.Add(MainColumn.Header)
             Controls.Add(Inner)
             AddHandler Inner.ItemSelectionChanged, AddressOf InnerSelected
-            AddHandler Inner.DoubleClick, Sub() DoubleClicked(1)
-            AddHandler Inner.MouseDoubleClick, Sub() DoubleClicked(2)
+            AddHandler Inner.DoubleClick, AddressOf DoubleClicked
         End Sub
 
         Public Property View As UltraListViewStyle
@@ -336,15 +333,7 @@ Namespace Infragistics.Win.UltraWinListView
             If e.IsSelected Then RaiseEvent ItemActivated(Me, New ItemActivatedEventArgs With {.Item = DirectCast(e.Item, UltraListViewItem)})
         End Sub
 
-        ''' <summary>One double-click raises both DoubleClick and MouseDoubleClick: the second of a pair is dropped.</summary>
-        Private Sub DoubleClicked(source As Integer)
-            Dim now As Integer = Environment.TickCount
-            If dblFrom <> 0 AndAlso dblFrom <> source AndAlso now - dblTime < SystemInformation.DoubleClickTime Then
-                dblFrom = 0
-                Return
-            End If
-            dblFrom = source
-            dblTime = now
+        Private Sub DoubleClicked(sender As Object, e As EventArgs)
             Dim it As UltraListViewItem = Current()
             If it IsNot Nothing Then RaiseEvent ItemDoubleClick(Me, New ItemDoubleClickEventArgs With {.Item = it})
         End Sub

@@ -380,7 +380,7 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         ''' <summary>A new item for the instance inst, showing the root tool of the same key.</summary>
         Friend Function MakeItem(inst As ToolBase, inMenu As Boolean) As ToolStripItem
-            Dim root As ToolBase = If(Tools.Find(Function(t) t.Key = inst.Key), inst)
+            Dim root As ToolBase = If(Tools(inst.Key), inst)
             root.Manager = Me
             Dim it As ToolStripItem = root.CreateItem(inMenu)
             it.Name = root.Key
