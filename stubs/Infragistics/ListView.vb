@@ -259,6 +259,8 @@ Namespace Infragistics.Win.UltraWinListView
         Implements ISupportInitialize
         Friend ReadOnly Inner As New ListView With {.Dock = DockStyle.Fill, .CheckBoxes = True, .View = View.Details, .FullRowSelect = True, .HideSelection = False, .MultiSelect = False}
         Private vw As UltraListViewStyle
+        Private doubleDown As Boolean
+        Private selfTicked As ListViewItem
 
         Public Event ItemActivated As EventHandler(Of ItemActivatedEventArgs)
         Public Event ItemDoubleClick As EventHandler(Of ItemDoubleClickEventArgs)
@@ -282,6 +284,8 @@ Namespace Infragistics.Win.UltraWinListView
             Controls.Add(Inner)
             AddHandler Inner.ItemSelectionChanged, AddressOf InnerSelected
             AddHandler Inner.DoubleClick, AddressOf DoubleClicked
+            AddHandler Inner.MouseDown, Sub(s, e) doubleDown = (e.Clicks = 2)
+            AddHandler Inner.ItemCheck, Sub(s, e) If doubleDown Then selfTicked = Inner.Items(e.Index)
         End Sub
 
         Public Property View As UltraListViewStyle
@@ -333,7 +337,11 @@ Namespace Infragistics.Win.UltraWinListView
             If e.IsSelected Then RaiseEvent ItemActivated(Me, New ItemActivatedEventArgs With {.Item = DirectCast(e.Item, UltraListViewItem)})
         End Sub
 
+        ''' <summary>Mono's ListView ticks an item on a double-click itself: that is undone, ItemDoubleClick's handler decides.</summary>
         Private Sub DoubleClicked(sender As Object, e As EventArgs)
+            doubleDown = False
+            If selfTicked IsNot Nothing Then selfTicked.Checked = Not selfTicked.Checked
+            selfTicked = Nothing
             Dim it As UltraListViewItem = Current()
             If it IsNot Nothing Then RaiseEvent ItemDoubleClick(Me, New ItemDoubleClickEventArgs With {.Item = it})
         End Sub
