@@ -354,8 +354,8 @@ Public Class frmMain
             ' Aktuellen Ordner sichern
             aktOtlFolder = utvOtlFolder.SelectedNodes(0).ToString
             ' Die im Ordner enthaltene Anzahl an E-Mails abtrennen
-            If Not aktOtlFolder.IndexOf(" ") = -1 Then
-                aktOtlFolder = aktOtlFolder.Substring(0, aktOtlFolder.IndexOf(" "))
+            If Not aktOtlFolder.LastIndexOf(" ") = -1 Then
+                aktOtlFolder = aktOtlFolder.Substring(0, aktOtlFolder.LastIndexOf(" "))
             End If
             usbMain.Panels.Item("aktOtlFolder").Text = aktOtlFolder
             aktFldKey = aktNode.Key

@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Xml.Linq
 Imports Microsoft.Win32
 Imports ExAttachments
 Imports Infragistics.Win.UltraWinToolbars
@@ -52,11 +53,7 @@ Public MustInherit Class AppTest
         Registry.LocalMachine.DeleteSubKeyTree(ProductKeyPath, False)
         SetInstallDate(Date.Today.AddDays(-10))
 
-        RegisterType(".pdf", "Test.Pdf", "PDF-Dokument")
-        RegisterType(".doc", "Test.Doc", "Word-Dokument")
-        RegisterType(".txt", "Test.Txt", "Textdokument")
-        RegisterType(".xls", "Test.Xls", "Excel-Arbeitsblatt")
-        RegisterType(".zip", "Test.Zip", "ZIP-Archiv")
+        RegisterSampleTypes(Path.Combine(root, "stubs", "ClassesRoot"))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -80,6 +77,18 @@ Public MustInherit Class AppTest
 
     Protected Shared Sub SetInstallDate(ByVal day As Date)
         Registry.LocalMachine.CreateSubKey(ProductKeyPath).SetValue("InstallDate", day.ToString("dd.MM.yyyy"))
+    End Sub
+
+    ''' <summary>Registers the sample's file types (stubs/ClassesRoot), each key unless already there, as the README's start does.</summary>
+    Private Sub RegisterSampleTypes(ByVal classesRoot As String)
+        For Each top As String In Directory.GetDirectories(classesRoot)
+            If Registry.ClassesRoot.OpenSubKey(Path.GetFileName(top)) IsNot Nothing Then Continue For
+            For Each values As String In Directory.GetFiles(top, "values.xml", SearchOption.AllDirectories)
+                Dim name As String = Path.GetDirectoryName(values).Substring(classesRoot.Length + 1).Replace("/"c, "\"c)
+                Registry.ClassesRoot.CreateSubKey(name).SetValue("", XElement.Load(values).Element("value").Value)
+            Next
+            addedClasses.Add(Path.GetFileName(top))
+        Next
     End Sub
 
     ''' <summary>Registers an extension, unless already there, as Windows does: extension -> class with the type's name.</summary>

@@ -33,7 +33,7 @@ Public Class JobTests
         Assert.Equal("Persönliche Ordner (0)", main.utvOtlFolder.Nodes(0).ToString)
         Assert.Equal("Posteingang (3)", main.utvOtlFolder.SelectedNodes(0).ToString)
         Assert.Equal({"Angebot.doc", "Notizen.txt", "Rechnung.pdf"}, ListedNames(main))
-        Assert.Equal("PDF-Dokument", Listed(main, "Rechnung.pdf").SubItems(0).Value)
+        Assert.Equal("Adobe Acrobat-Dokument", Listed(main, "Rechnung.pdf").SubItems(0).Value)
     End Sub
 
     <Fact>
@@ -42,13 +42,16 @@ Public Class JobTests
         SelectFolder(main, "Projekte")
         Dim item As UltraListViewItem = Listed(main, "Plan.xls")
         Assert.Equal(1, main.ulvAttachmentsList.Items.Count)
-        Assert.Equal("Excel-Arbeitsblatt", item.SubItems(0).Value)
+        Assert.Equal("Microsoft Excel 97-2003-Arbeitsblatt", item.SubItems(0).Value)
         Assert.Equal("Dieter Krause", item.SubItems(1).Value)
         Assert.Equal("\\Persönliche Ordner\Posteingang\Projekte", item.SubItems(2).Value)
         Assert.Equal(CheckState.Checked, item.CheckState)
-        Assert.Equal("Excel-Arbeitsblatt", item.Group.Text)
+        Assert.Equal("Microsoft Excel 97-2003-Arbeitsblatt", item.Group.Text)
         Assert.Equal("Auflistung der E-Mails mit Anhängen aus dem Ordner Projekte (1 Anhänge)", main.ugbAttachmentsList.Text)
         Assert.Equal("Projekte", main.usbMain.Panels.Item("aktOtlFolder").Text)
+        SelectFolder(main, "Gesendete Objekte")
+        Assert.Equal("Auflistung der E-Mails mit Anhängen aus dem Ordner Gesendete Objekte (1 Anhänge)", main.ugbAttachmentsList.Text)
+        Assert.Equal("Gesendete Objekte", main.usbMain.Panels.Item("aktOtlFolder").Text)
     End Sub
 
     <Fact>
@@ -154,8 +157,8 @@ Public Class JobTests
         Answer(Press(DialogResult.OK))
         Click(main, "SaveAll")
         Assert.Equal("Es wurden 2 Anhänge gespeichert.", Messages.Last)
-        Assert.Equal({"PDF-Dokument/Rechnung.pdf", "Word-Dokument/Angebot.doc"}, SavedFiles)
-        Assert.StartsWith("%PDF", File.ReadAllText(Path.Combine(Dest, "PDF-Dokument", "Rechnung.pdf")))
+        Assert.Equal({"Adobe Acrobat-Dokument/Rechnung.pdf", "Microsoft Word 97-2003-Dokument/Angebot.doc"}, SavedFiles)
+        Assert.StartsWith("%PDF", File.ReadAllText(Path.Combine(Dest, "Adobe Acrobat-Dokument", "Rechnung.pdf")))
     End Sub
 
     <Fact>

@@ -61,7 +61,7 @@ Public Class RuleTests
         ToolItem(main, "FolderPath").Text = Path.Combine(Dest, "Getippt")
         Answer(Press(DialogResult.OK))
         Click(main, "SaveAll")
-        Assert.Contains("Getippt/PDF-Dokument/Rechnung.pdf", SavedFiles)
+        Assert.Contains("Getippt/Adobe Acrobat-Dokument/Rechnung.pdf", SavedFiles)
     End Sub
 
     <Fact>
@@ -69,7 +69,7 @@ Public Class RuleTests
         Global.ExAttachments.My.MySettings.Default.SaveType = 1
         Dim main As frmMain = StartMain()
         Click(main, "SaveAll")
-        Assert.Equal({"Excel-Arbeitsblatt/Plan.xls", "PDF-Dokument/Rechnung.pdf", "Textdokument/Notizen.txt", "Word-Dokument/Angebot.doc"}, SavedFiles)
+        Assert.Equal({"Adobe Acrobat-Dokument/Rechnung.pdf", "Microsoft Excel 97-2003-Arbeitsblatt/Plan.xls", "Microsoft Word 97-2003-Dokument/Angebot.doc", "Textdokument/Notizen.txt"}, SavedFiles)
     End Sub
 
     <Fact>
@@ -79,7 +79,7 @@ Public Class RuleTests
         SelectFolder(main, "Projekte")
         Click(main, "SaveAll")
         Assert.Equal(5, SavedFiles.Length)
-        Assert.Contains("ZIP-Archiv/Archiv.zip", SavedFiles)
+        Assert.Contains("ZIP-komprimierter Ordner/Archiv.zip", SavedFiles)
         Assert.Equal("Posteingang (3)", main.utvOtlFolder.SelectedNodes(0).ToString)
     End Sub
 
@@ -108,7 +108,7 @@ Public Class RuleTests
         Assert.StartsWith("-----", plain.TextBody)
         Assert.Contains("Notizen.txt", plain.TextBody)
         Assert.Contains("Angebot.doc", plain.TextBody)
-        Assert.Contains("Word-Dokument/Angebot.doc", SavedFiles)
+        Assert.Contains("Microsoft Word 97-2003-Dokument/Angebot.doc", SavedFiles)
     End Sub
 
     <Fact>
