@@ -168,7 +168,7 @@ Public Class frmMain
 
             Case "ShowMail"
                 ' Zeigt die momentan markierte Mail an
-                aktMailItem.Display()
+                If Not IsNothing(aktMailItem) Then aktMailItem.Display()
 
             Case "SaveAll"
                 If (DirectCast(DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True) Then
@@ -509,6 +509,9 @@ Public Class frmMain
     ' *** Ermitteln des Dateityps ***
     ' *******************************
     Private Sub SetFileType(ByVal FileExtension As String, ByRef Item As Infragistics.Win.UltraWinListView.UltraListViewItem, ByRef FileType As String)
+        ' Unbekannt, solange die Registry keinen Dateityp nennt
+        Item.SubItems(0).Value = "unbekannt"
+        FileType = "unbekannt"
         Try
             ' Initialisieren eines Registry-Keys anhand der Dateiendung.
             Dim rk As RegistryKey = Registry.ClassesRoot.OpenSubKey(FileExtension, False)
@@ -517,6 +520,7 @@ Public Class frmMain
                 ' Nehmen den Namen des Pfads der Anlage
                 Dim strAnlagePfad As String = String.Empty
                 Dim Wert As Object = rk.GetValue("")
+                rk.Close()
                 rk = Registry.ClassesRoot.OpenSubKey(Wert, False)
                 Wert = rk.GetValue("")
 
@@ -529,8 +533,11 @@ Public Class frmMain
                 End If
 
                 ' Der Aufruf des Icons erfolgt nach einem anderen Key.
+                Dim rkClass As RegistryKey = rk
                 rk = rk.OpenSubKey("Shell\Open\Command", False)
+                rkClass.Close()
                 Wert = rk.GetValue("")
+                rk.Close()
 
                 If Not IsNothing(Wert) Then
                     ' Ermitteln des Icons
@@ -546,6 +553,7 @@ Public Class frmMain
                         Dim ico As Icon = Icon.ExtractAssociatedIcon(strAnlagePfad)
                         ' Umwandeln in eine Bitmap
                         Dim btm As Bitmap = ico.ToBitmap
+                        ico.Dispose()
                         ' Bitmap dem Eintrag zuweisen
                         Item.Appearance.Image = btm
                     End If
@@ -689,6 +697,8 @@ Public Class frmMain
     ' ***************************************************************************************************
     Private Sub SaveByXX(ByVal SaveBy As SaveBy, ByVal ReadyMessage As Boolean)
         Dim intCountSaves As Integer = 0
+        ' Eigene Variable, damit die in der Liste markierte Mail (aktMailItem) erhalten bleibt
+        Dim aktMailItem As Outlook.MailItem
 
         Dim item As Infragistics.Win.UltraWinListView.UltraListViewItem
         For Each item In ulvAttachmentsList.CheckedItems
@@ -705,8 +715,8 @@ Public Class frmMain
                         ' Verzeichnisname = Ordner
                         DirectoryPath += item.SubItems.Item(2).Value.ToString
                     Case ExAttachments.frmMain.SaveBy.MailSenderName
-                        ' Verzeichnisname = Absender
-                        DirectoryPath += item.SubItems.Item(1).Value.ToString
+                        ' Verzeichnisname = Absender, als ein Ordnername (Pfadzeichen und ".." ersetzt)
+                        DirectoryPath += String.Join("_", item.SubItems.Item(1).Value.ToString.Split((New String(Path.GetInvalidFileNameChars) & "\/").ToCharArray)).Replace("..", "_")
                 End Select
                 ' Leerzeichen entfernen
                 DirectoryPath = DirectoryPath.Trim
@@ -722,14 +732,21 @@ Public Class frmMain
                     Attachment = aktMailItem.Attachments(intCountAttachments)
 
                     If item.Value = Attachment.DisplayName Then
+                        ' Wird der Anhang danach gelöscht, einen im Verzeichnis freien Dateinamen wählen
+                        Dim strFileName As String = Attachment.FileName
+                        Dim intCopy As Integer = 1
+                        Do While DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked AndAlso File.Exists(DirectoryPath & "\" & strFileName)
+                            intCopy += 1
+                            strFileName = Path.GetFileNameWithoutExtension(Attachment.FileName) & " (" & intCopy.ToString & ")" & Path.GetExtension(Attachment.FileName)
+                        Loop
                         ' Attachment sichern
-                        Attachment.SaveAsFile(DirectoryPath & "\" & Attachment.FileName)
+                        Attachment.SaveAsFile(DirectoryPath & "\" & strFileName)
 
                         ' Wenn sichern erfolgreich, dann
                         ' E-Mail überarbeiten (ersetzen von Text bzw. HTML-Code).
                         ' *** Löschen des Anhangs, wenn das entsprechende Token gesetzt ist ***.
                         If DirectCast(DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True Then
-                            Dim strAnlagePfad As String = DirectoryPath & "\" & Attachment.FileName
+                            Dim strAnlagePfad As String = DirectoryPath & "\" & strFileName
                             Dim strAnlagePfadLink As String = DirectoryPath
 
                             strAnlagePfad = strAnlagePfad.Replace("ä", "%E4")
@@ -757,8 +774,14 @@ Public Class frmMain
                                     Dim strSearchText As String = "<div class=Section1>"
                                     Dim index As Integer
                                     index = strHTMLCode.IndexOf(strSearchText)
-                                    ' Hier neuen Text einfügen
-                                    index += strSearchText.Length + 1
+                                    If index = -1 Then
+                                        ' Ohne diesen Abschnitt den Text direkt hinter dem Body-Tag (oder am Anfang) einfügen
+                                        Dim bodyTag As Match = Regex.Match(strHTMLCode, "<body[^>]*>", RegexOptions.IgnoreCase)
+                                        index = If(bodyTag.Success, bodyTag.Index + bodyTag.Length, 0)
+                                    Else
+                                        ' Hier neuen Text einfügen
+                                        index += strSearchText.Length + 1
+                                    End If
 
                                     Dim strEinfügeText As String
                                     Dim strAnlagePfadLinkHref As String = "<a href='file:///" & strAnlagePfad & "'>" & Attachment.FileName & "</a>"
@@ -828,10 +851,11 @@ Public Class frmMain
     End Sub
 
     Private Sub tsmiGroupeChange_Click(sender As Object, e As System.EventArgs) Handles tsmiGroupeChange.Click
-        Dim aktPoint As Point = New Point(Cursor.Position)
+        ' Die Stelle, an der das Kontextmenü geöffnet wurde, in Koordinaten der Liste
+        Dim aktPoint As Point = ulvAttachmentsList.PointToClient(cmsListView.Location)
         Dim aktGroup As Infragistics.Win.UltraWinListView.UltraListViewGroup = ulvAttachmentsList.GroupFromPoint(aktPoint)
 
-        If IsNothing(aktGroup) Then
+        If IsNothing(aktGroup) AndAlso Not IsNothing(aktItem) Then
             ' Anderer Variablenbezug
             aktGroup = aktItem.Group
         End If
@@ -861,7 +885,7 @@ Public Class frmMain
 
     Private Sub tsmiGetMail_Click(sender As Object, e As System.EventArgs) Handles tsmiGetMail.Click
         ' Zeigt die momentan markierte Mail an
-        aktMailItem.Display()
+        If Not IsNothing(aktMailItem) Then aktMailItem.Display()
     End Sub
 
 #End Region

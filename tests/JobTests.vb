@@ -79,7 +79,18 @@ Public Class JobTests
     <Fact>
     Public Sub RenameGroup_TakesTheNewNameAndRefusesAnEmptyOne()
         Dim main As frmMain = StartMain()
+        Dim list As ListView = DirectCast(main.ulvAttachmentsList.Controls(0), ListView)
+        main.cmsListView.Show(list, list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Angebot.doc").Bounds.Location + New Drawing.Size(5, 5))
+        Answer(Sub(f)
+                   DirectCast(f, frmEditor).uteEditor.Text = "Angebote"
+                   Press(DialogResult.OK)(f)
+               End Sub)
+        main.tsmiGroupeChange.PerformClick()
+        main.cmsListView.Close()
+        Assert.Equal("Angebote", Listed(main, "Angebot.doc").Group.Text)
+
         Activate(main, "Rechnung.pdf")
+        main.cmsListView.Show(list, New Drawing.Point(5, list.ClientSize.Height - 5))
         Answer(Sub(f)
                    DirectCast(f, frmEditor).uteEditor.Text = "Rechnungen"
                    Press(DialogResult.OK)(f)
@@ -96,11 +107,15 @@ Public Class JobTests
     <Fact>
     Public Sub ShowMail_DisplaysTheSelectedMail()
         Dim main As frmMain = StartMain()
-        Activate(main, "Angebot.doc")
+        Click(main, "ShowMail")
+        Activate(main, "Rechnung.pdf")
+        Answer(Press(DialogResult.OK))
+        Click(main, "SaveAll")
         Click(main, "ShowMail")
         main.tsmiGetMail.PerformClick()
-        Dim shown = Application.OpenForms.Cast(Of Form).Where(Function(f) AllControls(f).Any(Function(c) c.Text.Contains("Bernd Schulz")))
+        Dim shown = Application.OpenForms.Cast(Of Form).Where(Function(f) AllControls(f).Any(Function(c) c.Text.Contains("Von: ")))
         Assert.Equal(2, shown.Count)
+        Assert.All(shown, Sub(f) Assert.Contains(AllControls(f), Function(c) c.Text.Contains("Anna Becker")))
     End Sub
 
     <Fact>

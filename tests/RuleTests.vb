@@ -33,13 +33,19 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub FileType_IsUnknownWhereTheClassHasNoName()
+    Public Sub FileType_IsUnknownWhereTheClassHasNoNameOrTheExtensionIsNotRegistered()
         RegisterType(".xyz", "Test.Xyz", Nothing)
         WriteMail("Daten.xyz", "<p>Daten</p>")
+        WriteMail("Roh.qqq", "<p>Roh</p>")
         Dim main As frmMain = StartMain()
         SelectFolder(main, "Projekte")
         Assert.Equal("unbekannt", Listed(main, "Daten.xyz").SubItems(0).Value)
         Assert.Equal("unbekannt", Listed(main, "Daten.xyz").Group.Text)
+        Assert.Equal("unbekannt", Listed(main, "Roh.qqq").SubItems(0).Value)
+        Assert.Equal("unbekannt", Listed(main, "Roh.qqq").Group.Text)
+        Answer(Press(DialogResult.OK))
+        Click(main, "SaveAll")
+        Assert.Contains("unbekannt/Roh.qqq", SavedFiles)
     End Sub
 
     <Fact>
@@ -53,6 +59,13 @@ Public Class RuleTests
         Answer(Press(DialogResult.OK))
         Click(main, "SaveAll")
         Assert.Contains("Persönliche Ordner/Posteingang/Notizen.txt", SavedFiles)
+
+        WriteMail("Lieferschein.pdf", "<p>Lieferschein</p>", "..\Böse")
+        Pick(main, "SaveBy", 1)
+        SelectFolder(main, "Projekte")
+        Answer(Press(DialogResult.OK))
+        Click(main, "SaveAll")
+        Assert.Contains("__Böse/Lieferschein.pdf", SavedFiles)
     End Sub
 
     <Fact>
@@ -87,14 +100,19 @@ Public Class RuleTests
     Public Sub Delete_PutsTheNoteIntoHtmlAndPlainBodiesAndRemovesTheAttachments()
         Global.ExAttachments.My.MySettings.Default.DeleteAttachment = True
         WriteMail("Bericht.pdf", "<html><body><p>Guten Tag, hier der Bericht.</p></body></html>")
+        WriteMail("Plan.xls", "<p>Plan</p>")
         Dim main As frmMain = StartMain(Press(DialogResult.OK))
         SelectFolder(main, "Projekte")
         Answer(Press(DialogResult.Yes), Press(DialogResult.OK))
         Click(main, "SaveAll")
-        Assert.Equal("Es wurden 2 Anhänge gespeichert.", Messages.Last)
+        Assert.Equal("Es wurden 3 Anhänge gespeichert.", Messages.Last)
         Dim other As MimeMessage = MimeMessage.Load(Path.Combine(Store, "Posteingang", "Projekte", "09-Bericht.pdf.eml"))
         Assert.Empty(other.Attachments)
         Assert.Contains("Bericht.pdf</a>' wurde im Verzeichnis", other.HtmlBody)
+        Assert.Contains("<body><hr>*** OutlookExAttachments ***", other.HtmlBody)
+        Assert.Contains("Microsoft Excel 97-2003-Arbeitsblatt/Plan.xls", SavedFiles)
+        Assert.Contains("Microsoft Excel 97-2003-Arbeitsblatt/Plan (2).xls", SavedFiles)
+        Assert.Contains("Plan%20(2).xls", MimeMessage.Load(Path.Combine(Store, "Posteingang", "Projekte", "09-Plan.xls.eml")).HtmlBody)
 
         SelectFolder(main, "Posteingang")
         Answer(Press(DialogResult.Yes), Press(DialogResult.OK))
@@ -122,11 +140,11 @@ Public Class RuleTests
         Assert.Equal(2, MimeMessage.Load(Path.Combine(Store, "Posteingang", "02-Angebot.eml")).Attachments.Count)
     End Sub
 
-    Private Sub WriteMail(ByVal attachment As String, ByVal htmlBody As String)
+    Private Sub WriteMail(ByVal attachment As String, ByVal htmlBody As String, Optional ByVal sender As String = "Eva Roth")
         Dim body As New BodyBuilder With {.HtmlBody = htmlBody}
         body.Attachments.Add(attachment, System.Text.Encoding.ASCII.GetBytes("Inhalt"))
         Dim mail As New MimeMessage
-        mail.From.Add(New MailboxAddress("Eva Roth", "eva.roth@example.com"))
+        mail.From.Add(New MailboxAddress(sender, "eva.roth@example.com"))
         mail.Subject = "Bericht"
         mail.Body = body.ToMessageBody
         mail.WriteTo(Path.Combine(Store, "Posteingang", "Projekte", "09-" & attachment & ".eml"))
