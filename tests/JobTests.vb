@@ -81,20 +81,14 @@ Public Class JobTests
         Dim main As frmMain = StartMain()
         Dim list As ListView = DirectCast(main.ulvAttachmentsList.Controls(0), ListView)
         main.cmsListView.Show(list, list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Angebot.doc").Bounds.Location + New Drawing.Size(5, 5))
-        Answer(Sub(f)
-                   DirectCast(f, frmEditor).uteEditor.Text = "Angebote"
-                   Press(DialogResult.OK)(f)
-               End Sub)
+        Answer(EnterGroupName("Angebote"))
         main.tsmiGroupeChange.PerformClick()
         main.cmsListView.Close()
         Assert.Equal("Angebote", Listed(main, "Angebot.doc").Group.Text)
 
         Activate(main, "Rechnung.pdf")
         main.cmsListView.Show(list, New Drawing.Point(5, list.ClientSize.Height - 5))
-        Answer(Sub(f)
-                   DirectCast(f, frmEditor).uteEditor.Text = "Rechnungen"
-                   Press(DialogResult.OK)(f)
-               End Sub)
+        Answer(EnterGroupName("Rechnungen"))
         main.tsmiGroupeChange.PerformClick()
         Assert.Equal("Rechnungen", Listed(main, "Rechnung.pdf").Group.Text)
 
@@ -103,6 +97,14 @@ Public Class JobTests
         Assert.Equal("Es muss ein Gruppenname angegeben werden!", Messages.Last)
         Assert.Equal("Rechnungen", Listed(main, "Rechnung.pdf").Group.Text)
     End Sub
+
+    ''' <summary>Types the name into the group editor (frmEditor) and presses OK.</summary>
+    Private Function EnterGroupName(ByVal name As String) As Action(Of Form)
+        Return Sub(f)
+                   DirectCast(f, frmEditor).uteEditor.Text = name
+                   Press(DialogResult.OK)(f)
+               End Sub
+    End Function
 
     <Fact>
     Public Sub ShowMail_DisplaysTheSelectedMail()
