@@ -65,12 +65,12 @@ Public Class frmMain
     Friend Sub StartUp()
 
         ' -- Die Speichen-Button erst aktivieren, wenn die Verbindung zu Outlook besteht und wenn sich Anhänge in der Liste befinden
-        DirectCast(DirectCast(utmMain.Tools("SaveAll"), Infragistics.Win.UltraWinToolbars.ButtonTool), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = False
-        DirectCast(DirectCast(utmMain.Tools("SaveOne"), Infragistics.Win.UltraWinToolbars.ButtonTool), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = False
+        DirectCast(utmMain.Tools("SaveAll"), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = False
+        DirectCast(utmMain.Tools("SaveOne"), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = False
 
         ' -- Die Check-Button erst aktivieren, wenn die Verbindung zu Outlook besteht
-        DirectCast(DirectCast(utmMain.Tools("CheckSet"), Infragistics.Win.UltraWinToolbars.ButtonTool), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = False
-        DirectCast(DirectCast(utmMain.Tools("CheckDelete"), Infragistics.Win.UltraWinToolbars.ButtonTool), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = False
+        DirectCast(utmMain.Tools("CheckSet"), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = False
+        DirectCast(utmMain.Tools("CheckDelete"), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = False
 
         ' Listview 'Attachmentslist' konfigurieren
         ' *****************************************
@@ -103,14 +103,14 @@ Public Class frmMain
         With My.Settings
             ' Zielverzeichnis
             If String.IsNullOrEmpty(.FldDestination) Then
-                DirectCast(DirectCast(utmMain.Tools("FolderPath"), Infragistics.Win.UltraWinToolbars.TextBoxTool), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+                DirectCast(utmMain.Tools("FolderPath"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments
             Else
-                DirectCast(DirectCast(utmMain.Tools("FolderPath"), Infragistics.Win.UltraWinToolbars.TextBoxTool), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text = .FldDestination
+                DirectCast(utmMain.Tools("FolderPath"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text = .FldDestination
             End If
-            DirectCast(DirectCast(utmMain.Tools("SaveBy"), Infragistics.Win.UltraWinToolbars.ComboBoxTool), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value = .SaveBy
-            DirectCast(DirectCast(utmMain.Tools("SaveType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value = .SaveType
-            DirectCast(DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = .DeleteAttachment
-            DirectCast(DirectCast(utmMain.Tools("GroupBy"), Infragistics.Win.UltraWinToolbars.ComboBoxTool), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value = .GroupBy
+            DirectCast(utmMain.Tools("SaveBy"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value = .SaveBy
+            DirectCast(utmMain.Tools("SaveType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value = .SaveType
+            DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = .DeleteAttachment
+            DirectCast(utmMain.Tools("GroupBy"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value = .GroupBy
         End With
 
     End Sub
@@ -123,7 +123,7 @@ Public Class frmMain
         ' === My Settings (Anwendungseinstellungen) speichern ===
         With My.Settings
             ' Zielverzeichnis speichern
-            .FldDestination = DirectCast(DirectCast(utmMain.Tools("FolderPath"), Infragistics.Win.UltraWinToolbars.TextBoxTool), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text
+            .FldDestination = DirectCast(utmMain.Tools("FolderPath"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text
             ' Einstellungen speichern
             .Save()
         End With
@@ -171,10 +171,10 @@ Public Class frmMain
                 If Not IsNothing(aktMailItem) Then aktMailItem.Display()
 
             Case "SaveAll"
-                If (DirectCast(DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True) Then
+                If (DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True) Then
                     Dim strMessage As String = "Es werden alle Anhänge nach dem Speichern aus den betreffenden E-Mails gelöscht!" & vbCrLf & "Das Löschen kann nicht rückgängig gemacht werden!" & vbCrLf & vbCrLf & "Möchten Sie die Anhänge wirklich löschen?"
                     If MessageBox.Show(strMessage, "Warnung", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
-                        DirectCast(DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
+                        DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
                     End If
                 End If
                 Me.Cursor = Cursors.WaitCursor
@@ -219,7 +219,7 @@ Public Class frmMain
                     ' Ausgabe der Ordnerstruktur
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                         ' Den Pfad in das Textfeld eintragen
-                        DirectCast(DirectCast(utmMain.Tools("FolderPath"), Infragistics.Win.UltraWinToolbars.TextBoxTool), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text = .SelectedPath
+                        DirectCast(utmMain.Tools("FolderPath"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text = .SelectedPath
                         ' Verzeichnis in den User-Settings speichern
                         My.Settings.FldDestination = .SelectedPath
                         ' User-Settings speichern
@@ -255,20 +255,20 @@ Public Class frmMain
         Select Case e.Tool.Key
             Case "DeleteAttachment"
                 ' Warnung bei Bestätigung der Funktion
-                If DirectCast(DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True Then
+                If DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True Then
                     Dim strMessage As String = "Mit Aktivierung dieser Funktion wird nach der Speicherung" & vbCrLf & "der betreffende Anhang aus der E-Mail gelöscht." & vbCrLf & "Das Löschen kann nicht rückgängig gemacht werden!"
                     MessageBox.Show(strMessage, "Warnung", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 ' Einstellungen in den User-Settings speichern
                 With My.Settings
-                    .DeleteAttachment = DirectCast(DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked
+                    .DeleteAttachment = DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked
                     ' Einstellungen speichern
                     .Save()
                 End With
 
             Case "SaveType"
                 ' Art des Speicherns aktualisieren
-                aktSaveType = DirectCast(DirectCast(utmMain.Tools("SaveType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value
+                aktSaveType = DirectCast(utmMain.Tools("SaveType"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value
                 ' Einstellungen in den User-Settings speichern
                 With My.Settings
                     ' Wert der Aufzählung in das Textfeld eintragen
@@ -279,7 +279,7 @@ Public Class frmMain
 
             Case "SaveBy"
                 ' Art des Speicherns nach Kategorie aktualisieren
-                aktSaveBy = DirectCast(DirectCast(utmMain.Tools("SaveBy"), Infragistics.Win.UltraWinToolbars.ComboBoxTool), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value
+                aktSaveBy = DirectCast(utmMain.Tools("SaveBy"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value
                 ' Einstellungen in den User-Settings speichern
                 With My.Settings
                     ' Wert der Aufzählung in das Textfeld eintragen
@@ -290,7 +290,7 @@ Public Class frmMain
 
             Case "GroupBy"
                 ' Art der Gruppierung aktualisieren
-                aktGroupBy = DirectCast(DirectCast(utmMain.Tools("GroupBy"), Infragistics.Win.UltraWinToolbars.ComboBoxTool), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value
+                aktGroupBy = DirectCast(utmMain.Tools("GroupBy"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Value
                 ' Einstellungen in den User-Settings speichern
                 With My.Settings
                     ' Wert der Aufzählung in das Textfeld eintragen
@@ -651,12 +651,12 @@ Public Class frmMain
         ' Outlook-Ordnerstruktur im LinkTreeView anzeigen
         If GetOtlFolder() = True Then
             ' *** Speicherfunktion aktivieren ***
-            DirectCast(DirectCast(utmMain.Tools("SaveAll"), Infragistics.Win.UltraWinToolbars.ButtonTool), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = True
-            DirectCast(DirectCast(utmMain.Tools("SaveOne"), Infragistics.Win.UltraWinToolbars.ButtonTool), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = True
+            DirectCast(utmMain.Tools("SaveAll"), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = True
+            DirectCast(utmMain.Tools("SaveOne"), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = True
 
             ' *** Check-Funktion aktivieren ***
-            DirectCast(DirectCast(utmMain.Tools("CheckSet"), Infragistics.Win.UltraWinToolbars.ButtonTool), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = True
-            DirectCast(DirectCast(utmMain.Tools("CheckDelete"), Infragistics.Win.UltraWinToolbars.ButtonTool), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = True
+            DirectCast(utmMain.Tools("CheckSet"), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = True
+            DirectCast(utmMain.Tools("CheckDelete"), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = True
             strResult = True
         Else
             strResult = False
@@ -745,7 +745,7 @@ Public Class frmMain
                         ' Wenn sichern erfolgreich, dann
                         ' E-Mail überarbeiten (ersetzen von Text bzw. HTML-Code).
                         ' *** Löschen des Anhangs, wenn das entsprechende Token gesetzt ist ***.
-                        If DirectCast(DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True Then
+                        If DirectCast(utmMain.Tools("DeleteAttachment"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True Then
                             Dim strAnlagePfad As String = DirectoryPath & "\" & strFileName
                             Dim strAnlagePfadLink As String = DirectoryPath
 
