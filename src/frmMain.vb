@@ -465,7 +465,6 @@ Public Class frmMain
 
     Private Sub GetOtlFolderSub(ByVal fld As Outlook.MAPIFolder, ByVal ParentNode As Infragistics.Win.UltraWinTree.UltraTreeNode)
         Try
-            Dim Depth As Integer = 0
             If fld.DefaultItemType = Outlook.OlItemType.olMailItem Then
                 ' *** Ordndername ermitteln ***
                 ' *****************************
@@ -646,7 +645,7 @@ Public Class frmMain
     ' *** Use: Fügt sämtliche vorhandenen Ordner mit den enthaltenen Mails mit Attachments in die TreeView 'utvOtlFolder ein'
     ' *** Return: Wenn TRUE, so wurde eine Verbindung zu Outlook hergestellt und die Daten ermittelt
     Friend Function GetOutlookData() As Boolean
-        Dim strResult As Boolean
+        Dim isConnected As Boolean
 
         ' Outlook-Ordnerstruktur im LinkTreeView anzeigen
         If GetOtlFolder() = True Then
@@ -657,16 +656,16 @@ Public Class frmMain
             ' *** Check-Funktion aktivieren ***
             DirectCast(utmMain.Tools("CheckSet"), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = True
             DirectCast(utmMain.Tools("CheckDelete"), Infragistics.Win.UltraWinToolbars.ButtonTool).SharedProps.Enabled = True
-            strResult = True
+            isConnected = True
         Else
-            strResult = False
+            isConnected = False
         End If
 
         ' Erstes Unterverzeichnis der Hauptverzeichnisse aufklappen
         utvOtlFolder.Nodes(0).Expanded = True
         nodePosteingang.Expanded = True
 
-        Return strResult
+        Return isConnected
 
     End Function
 
